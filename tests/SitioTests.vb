@@ -20,8 +20,7 @@ Public Class SitioTests
     End Function
 
     ' The cells of each row of the grid after its select link, joined by "|".
-    Private Function Filas(pagina As String) As String()
-        Dim html = Navegador.GetStringAsync(pagina).Result
+    Private Function Filas(html As String) As String()
         Return Regex.Matches(html, "Select</a></td><td>(.*?)</td>\s*</tr>").Select(Function(m) m.Groups(1).Value.Replace("</td><td>", "|")).ToArray()
     End Function
 
@@ -46,8 +45,9 @@ Public Class SitioTests
     <Fact>
     Public Sub PrincipalMuestraLosPedidosDelClienteDelMasAntiguoAlMasNuevo()
         Entrar("secreta")
-        Assert.Contains("<span id=""lblCliNom"">Ana Ruiz</span>", Navegador.GetStringAsync("Principal.aspx").Result)
-        Assert.Equal({"3|Bautizo|En proceso", "7|Boda|Entregado", "5|Fiesta|Pendiente"}, Filas("Principal.aspx"))
+        Dim html = Navegador.GetStringAsync("Principal.aspx").Result
+        Assert.Contains("<span id=""lblCliNom"">Ana Ruiz</span>", html)
+        Assert.Equal({"3|Bautizo|En proceso", "7|Boda|Entregado", "5|Fiesta|Pendiente"}, Filas(html))
     End Sub
 
     <Fact>
@@ -57,7 +57,7 @@ Public Class SitioTests
         Dim html = Navegador.GetStringAsync("Video.aspx").Result
         Assert.Contains("<span id=""lblCliNom"">Ana Ruiz</span>", html)
         Assert.Contains("<span id=""lblPedNom"">Boda</span>", html)
-        Assert.Equal({"banquete.mp4", "ceremonia.mp4"}, Filas("Video.aspx"))
+        Assert.Equal({"banquete.mp4", "ceremonia.mp4"}, Filas(html))
     End Sub
 
     <Fact>
