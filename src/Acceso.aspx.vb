@@ -10,7 +10,7 @@ Public Class Acceso
         Dim num As Integer
         Dim Sel As String
 
-        cn = New OleDbConnection("Provider=SQLOLEDB.1;Password=<password>;Persist Security Info=True;User ID=sa;Initial Catalog=BRARORIA;Data Source=dbserver.example")
+        cn = New OleDbConnection(ConfigurationManager.ConnectionStrings("BRARORIAOleDb").ConnectionString)
         cms = New OleDbCommand
         cn.Open()
         cms.Connection = cn
@@ -23,12 +23,12 @@ Public Class Acceso
         If Not dr.Read Then
             txtUsuario.Text = ""
             txtClave.Text = ""
-            MsgBox("¡ Error en la clave de entrada !")
+            ClientScript.RegisterStartupScript(Me.GetType(), "Error", "alert('¡ Error en la clave de entrada !');", True)
         Else
             num = dr.Item("Numero_cliente")
             Session("UsuNum") = num
             Session("Nombre") = dr.Item("Nombre")
-            Response.Redirect("~/Principal.aspx")
+            Response.Redirect("~/Principal.aspx", False)
         End If
         dr.Close()
         cn.Close()

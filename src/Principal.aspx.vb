@@ -12,7 +12,7 @@ Public Class Principal
         Dim CliNum As Integer = CInt(Session("UsuNum"))
         lblCliNom.Text = CStr(Session("Nombre"))
         ' *** Lectura de datos ***
-        cn = New SqlConnection("Data Source=dbserver.example;Initial Catalog=BRARORIA;User ID=sa;Password=<password>")
+        cn = New SqlConnection(ConfigurationManager.ConnectionStrings("BRARORIA").ConnectionString)
         cn.Open()
         Sel = "SELECT Numero_pedido, Nombre, Status FROM Pedido " &
                 "WHERE Cliente = @Cliente ORDER BY Fecha"

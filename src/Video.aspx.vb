@@ -15,24 +15,28 @@ Public Class WebForm1
 
         lblCliNom.Text = Session("CliNom")
         PedNum = Session("PedNum")
-        cn = New OleDbConnection("Provider=SQLOLEDB.1;Password=<password>;Persist Security Info=True;User ID=sa;Initial Catalog=BRARORIA;Data Source=dbserver.example")
+        cn = New OleDbConnection(ConfigurationManager.ConnectionStrings("BRARORIAOleDb").ConnectionString)
         cn.Open()
-        cms = New OleDbCommand
-        cms.Connection = cn
-        cms.CommandType = CommandType.Text
-        Sel = "Select Nombre FROM Pedido WHERE Numero_pedido = ?"
-        cms.CommandText = Sel
-        cms.Parameters.AddWithValue("@Numero_pedido", PedNum)
-        dr = cms.ExecuteReader()
-        dr.Read()
-        lblPedNom.Text = dr.Item("Nombre")
-        dr.Close()
-        cn.Close()
+        Try
+            cms = New OleDbCommand
+            cms.Connection = cn
+            cms.CommandType = CommandType.Text
+            Sel = "Select Nombre FROM Pedido WHERE Numero_pedido = ?"
+            cms.CommandText = Sel
+            cms.Parameters.AddWithValue("@Numero_pedido", PedNum)
+            dr = cms.ExecuteReader()
+            If dr.Read() Then
+                lblPedNom.Text = dr.Item("Nombre")
+            End If
+            dr.Close()
+        Finally
+            cn.Close()
+        End Try
 
         ' *** Captura de datos ***
         lblCliNom.Text = CStr(Session("Nombre"))
         ' *** Lectura de datos ***
-        cnSql = New SqlConnection("Data Source=dbserver.example;Initial Catalog=BRARORIA;User ID=sa;Password=<password>")
+        cnSql = New SqlConnection(ConfigurationManager.ConnectionStrings("BRARORIA").ConnectionString)
         cnSql.Open()
         Sel = "SELECT Archivo FROM Pedido_archivo " &
                 "WHERE Numero_pedido = @Numero_pedido AND Archivo LIKE '%.mp4' ORDER BY Archivo"
@@ -56,7 +60,9 @@ Public Class WebForm1
         NomVid = grwVideo.SelectedDataKey.Value
         If NomVid <> "" Then
             PedNum = CInt(Session("PedNum"))
-            Call Process.Start(arcdir & "\PEDIDO\PED" & Format(PedNum, "00000") & "\" & NomVid)
+            Response.ContentType = "video/mp4"
+            Response.TransmitFile(arcdir & "\PEDIDO\PED" & Format(PedNum, "00000") & "\" & NomVid)
+            Response.End()
         End If
     End Sub
 End Class

@@ -1,6 +1,7 @@
 ' Stand-in for SQL Server and its client libraries (SqlClient and OLE DB), which cannot be had here:
 ' only the members that the pages call, handed on to SQLite (Mono.Data.Sqlite). The database is the file
-' App_Data/<Initial Catalog>.db under the site's root; server, user and password go unused.
+' App_Data/<Initial Catalog>.db under the site's root; server, user and password go unused. SQLite keeps the file open
+' until the connection is closed and its commands are disposed, so a filled adapter or a closed reader disposes its command.
 Namespace Global.System.Data.SqlClient
     Public Class SqlConnection
         Friend ReadOnly Sqlite As Mono.Data.Sqlite.SqliteConnection
@@ -29,6 +30,7 @@ Namespace Global.System.Data.SqlClient
 
         Public Sub Fill(ds As DataSet)
             Call New Mono.Data.Sqlite.SqliteDataAdapter(SelectCommand).Fill(ds)
+            SelectCommand.Dispose()
         End Sub
     End Class
 End Namespace
@@ -70,15 +72,17 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(Sqlite.ExecuteReader())
+            Return New OleDbDataReader(Sqlite.ExecuteReader(), Sqlite)
         End Function
     End Class
 
     Public Class OleDbDataReader
         Private ReadOnly Lector As IDataReader
+        Private ReadOnly Comando As IDbCommand
 
-        Friend Sub New(lector As IDataReader)
+        Friend Sub New(lector As IDataReader, comando As IDbCommand)
             Me.Lector = lector
+            Me.Comando = comando
         End Sub
 
         Public Function Read() As Boolean
@@ -93,6 +97,7 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Lector.Close()
+            Comando.Dispose()
         End Sub
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' The jobs of the site, through HTTP to the copy that tests/run serves with the rows of datos.sql.
+' The jobs of the site, through HTTP to the copy that tests/run serves with the rows of datos.sql and a video of order 7.
 Public Class SitioTests
     Private ReadOnly Navegador As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .CookieContainer = New CookieContainer}) With {.BaseAddress = New Uri("http://127.0.0.1:8080/")}
 
@@ -24,20 +24,25 @@ Public Class SitioTests
         Return Regex.Matches(html, "Select</a></td><td>(.*?)</td>\s*</tr>").Select(Function(m) m.Groups(1).Value.Replace("</td><td>", "|")).ToArray()
     End Function
 
+    ' The files that the site's process holds open on its database.
+    Private Function Abiertos() As Integer
+        Return Process.GetProcessesByName("mono").SelectMany(Function(p) IO.Directory.GetFiles("/proc/" & p.Id & "/fd")).Count(Function(fd) New IO.FileInfo(fd).LinkTarget.EndsWith("BRARORIA.db"))
+    End Function
+
     <Fact>
     Public Sub EntrarLlevaAPrincipal()
         Dim respuesta = Entrar("secreta")
         Assert.Equal(HttpStatusCode.Found, respuesta.StatusCode)
         Assert.Equal("/Principal.aspx", respuesta.Headers.Location.OriginalString)
+        Assert.Equal(0, Abiertos())
     End Sub
 
     <Fact>
     Public Sub ClaveErroneaAvisaEnPantallaYVaciaLosCampos()
-        Dim respuesta = Task.Run(Function() Entrar("mala"))
-        Dim xdotool = Process.Start("xdotool", "search --sync --name ^JalveTo$ key Return")
-        Assert.True(xdotool.WaitForExit(60000))
-        Dim html = respuesta.Result.Content.ReadAsStringAsync().Result
-        Assert.Equal(HttpStatusCode.OK, respuesta.Result.StatusCode)
+        Dim respuesta = Entrar("mala")
+        Dim html = respuesta.Content.ReadAsStringAsync().Result
+        Assert.Equal(HttpStatusCode.OK, respuesta.StatusCode)
+        Assert.Contains("alert('¡ Error en la clave de entrada !');", html)
         Assert.Contains("<input type=""text"" name=""txtUsuario"" id=""txtUsuario"" />", html)
         Assert.Contains("<input type=""password"" name=""txtClave"" id=""txtClave"" />", html)
     End Sub
@@ -64,8 +69,8 @@ Public Class SitioTests
     Public Sub ElegirUnVideoAbreSuArchivo()
         Entrar("secreta")
         Elegir("Principal.aspx", 1)
-        Elegir("Video.aspx", 1)
-        Assert.Contains("Couldn't find executable //nas.example/SISTEMA/BRARORIA ARCHIVOS/Otros//PEDIDO/PED00007/ceremonia.mp4",
-                        IO.File.ReadAllText(Environment.GetEnvironmentVariable("JALVETO_LOG")))
+        Dim video = Elegir("Video.aspx", 1)
+        Assert.Equal("video/mp4", video.Content.Headers.ContentType.MediaType)
+        Assert.Equal("ceremonia de PED00007", video.Content.ReadAsStringAsync().Result)
     End Sub
 End Class
