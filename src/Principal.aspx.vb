@@ -32,8 +32,8 @@ Public Class Principal
         Dim PedNum As Integer = CInt(grwVideo.SelectedDataKey.Value)
 
         If PedNum > 0 Then
-            Session("CliNom") = CStr(lblCliNom.Text)
-            Session("PedNum") = CInt(PedNum)
+            Session("CliNom") = lblCliNom.Text
+            Session("PedNum") = PedNum
             Response.Redirect("~/Video.aspx")
         End If
     End Sub
